@@ -159,6 +159,11 @@ Public Class frmPostcodeAreaTests
     Public Sub OkRefusesBadInputAndKeepsTheDialogOpen()
         OpenDialog(modGlobal.EApplicationEdition.Professional)
         Dim txtKeywords = Find(Of TextBox)("txtKeywords")
+        txtKeywords.Text = "cafe"
+        Click("cmdAdd")
+        Assert.Equal(String.Empty, m_frm.m_szKeywords)
+        Assert.True(m_frm.Visible)
+
         Find(Of CheckedListBox)("chklstPostcodeArea").SetItemChecked(3, True)
         For Each szKeywords As String In {"   ", "cafe bar", "cafe-bar"}
             m_szMessage = String.Empty

@@ -453,7 +453,7 @@ Public Class frmPostcodeArea
         m_dicCounty.Add("County 066", "COUNTY066")
         m_dicCounty.Add("County 067", "COUNTY067")
         m_dicCounty.Add("County 068", "COUNTY068")
-        m_dicCounty.Add("County 069", "COUNTY067")
+        m_dicCounty.Add("County 069", "COUNTY069")
         m_dicCounty.Add("County 070", "COUNTY070")
         m_dicCounty.Add("County 071", "COUNTY071")
         m_dicCounty.Add("County 072", "COUNTY072")

@@ -153,6 +153,12 @@ Public Class frmPostcodeAreaTests
         Dim dicCounty As New Dictionary(Of String, String)
         m_frm.SelectedCounty(dicCounty)
         Assert.Equal(New Dictionary(Of String, String) From {{"County 002", "COUNTY002"}}, dicCounty)
+
+        Find(Of ComboBox)("cboCountry").SelectedItem = "Country 3"
+        Find(Of CheckedListBox)("chklstCounty").SetItemChecked(9, True)
+        dicCounty.Clear()
+        m_frm.SelectedCounty(dicCounty)
+        Assert.Equal(New Dictionary(Of String, String) From {{"County 069", "COUNTY069"}}, dicCounty)
     End Sub
 
     <Fact>
